@@ -1,0 +1,27 @@
+Imports System.Net
+Imports System.IO
+
+Public Class frmSourceCode
+
+    Friend Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub btnViewSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        btnViewSource.Enabled = False
+        Dim wclient As WebClient = Nothing
+
+        wclient = New WebClient
+        Try
+            Dim MyURL As Stream = wclient.OpenRead(txtURL.Text)
+            Dim MyStreamReader As StreamReader = New StreamReader(MyURL)
+            txtSource.Text = MyStreamReader.ReadToEnd()
+        Catch
+            MessageBox.Show("Invalid URL" & Environment.NewLine & _
+            "The file you are looking for cannot be found.", "Invalid URL", MessageBoxButtons.OK, _
+            MessageBoxIcon.Warning)
+        End Try
+        ' Runs after both success and failure, so the button is re-enabled either way.
+        btnViewSource.Enabled = True
+    End Sub
+End Class

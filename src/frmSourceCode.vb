@@ -13,13 +13,15 @@ Public Class frmSourceCode
 
         wclient = New WebClient
         Try
-            Dim MyURL As Stream = wclient.OpenRead(txtURL.Text)
-            Dim MyStreamReader As StreamReader = New StreamReader(MyURL)
-            txtSource.Text = MyStreamReader.ReadToEnd()
+            Using MyURL As Stream = wclient.OpenRead(txtURL.Text), MyStreamReader As StreamReader = New StreamReader(MyURL)
+                txtSource.Text = MyStreamReader.ReadToEnd()
+            End Using
         Catch
             MessageBox.Show("Invalid URL" & Environment.NewLine & _
             "The file you are looking for cannot be found.", "Invalid URL", MessageBoxButtons.OK, _
             MessageBoxIcon.Warning)
+        Finally
+            wclient.Dispose()
         End Try
         ' Runs after both success and failure, so the button is re-enabled either way.
         btnViewSource.Enabled = True

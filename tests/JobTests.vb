@@ -27,6 +27,7 @@ Public Class JobTests
                         onRequest()
                         If context.Request.Url.AbsolutePath = "/page" Then
                             Dim body As Byte() = Text.Encoding.UTF8.GetBytes(Page)
+                            context.Response.ContentLength64 = body.Length
                             context.Response.OutputStream.Write(body, 0, body.Length)
                         Else
                             context.Response.StatusCode = 404
@@ -84,12 +85,15 @@ Public Class JobTests
             Dim enabledDuringRead As New List(Of Boolean)
             Dim server As HttpListener = Serve(Sub() enabledDuringRead.Add(form.btnViewSource.Enabled))
             Try
-                Assert.Empty(ClickViewSource(form, server.Prefixes.First() & "page"))
+                ' Each read must release its connection, or a later one waits for a free one and fails.
+                For Each click As Integer In {1, 2, 3}
+                    Assert.Empty(ClickViewSource(form, server.Prefixes.First() & "page"))
+                Next
             Finally
                 server.Close()
             End Try
             Assert.Equal(Page, form.txtSource.Text)
-            Assert.Equal({False}, enabledDuringRead)
+            Assert.Equal({False, False, False}, enabledDuringRead)
             Assert.True(form.btnViewSource.Enabled)
         End Using
     End Sub

@@ -9,9 +9,7 @@ Public Class frmSourceCode
 
     Private Sub btnViewSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         btnViewSource.Enabled = False
-        Dim wclient As WebClient = Nothing
-
-        wclient = New WebClient
+        Dim wclient As New WebClient
         Try
             Using MyURL As Stream = wclient.OpenRead(txtURL.Text), MyStreamReader As StreamReader = New StreamReader(MyURL)
                 txtSource.Text = MyStreamReader.ReadToEnd()

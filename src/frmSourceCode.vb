@@ -11,7 +11,7 @@ Public Class frmSourceCode
         btnViewSource.Enabled = False
         Dim wclient As New WebClient
         Try
-            Using MyURL As Stream = wclient.OpenRead(txtURL.Text), MyStreamReader As StreamReader = New StreamReader(MyURL)
+            Using MyStream As Stream = wclient.OpenRead(txtURL.Text), MyStreamReader As StreamReader = New StreamReader(MyStream)
                 txtSource.Text = MyStreamReader.ReadToEnd()
             End Using
         Catch
